@@ -19,8 +19,7 @@ Public Class cctTelop
         ' Font.Size is in points; 24 pt gives 40.8, stored as a 41 pixel height.
         Me.Height = lblTelop1.Font.Size * 1.7
         Call msub_setResize()
-        ' Every resize puts the interval back to m_insSpeed (10 ms), replacing any value set
-        ' through Speed.
+        ' Every resize puts back the interval that Speed set (10 ms until then).
         Timer1.Interval = m_insSpeed
     End Sub
 
@@ -65,13 +64,13 @@ Public Class cctTelop
 
     Public Property Speed() As Integer
         Get
-            Speed = m_intInterval
+            Speed = m_insSpeed
         End Get
         Set(ByVal Value As Integer)
-            ' Interval is in milliseconds, so larger values scroll slower; values below 1 fail
-            ' in the timer after the field is stored.
-            m_intInterval = Value
-            Timer1.Interval = m_intInterval
+            ' Interval is in milliseconds, so larger values scroll slower; values below 1 are
+            ' refused by the timer before the field is stored.
+            Timer1.Interval = Value
+            m_insSpeed = Value
         End Set
     End Property
 

@@ -86,11 +86,15 @@ Public Class ControlTests
     End Sub
 
     <Fact>
-    Public Sub TelopSpeedIsTheIntervalInMilliseconds()
+    Public Sub TelopSpeedIsTheIntervalAndOutlivesResizes()
         Dim telop As cctTelop = Host(New cctTelop)
         telop.Speed = 50
+        telop.Width += 20
         Assert.Equal(50, telop.Speed)
         Assert.Throws(Of ArgumentOutOfRangeException)(Sub() telop.Speed = 0)
+        Assert.Equal(50, telop.Speed)
+        ' CaptionFont changes the height, so this resizes after the refused value.
+        telop.CaptionFont = New Font(FontFamily.GenericSansSerif, 12)
         telop.Active = True
         ' Five ticks of 50 ms; at the default 10 ms they take about 50 ms.
         Assert.InRange(TimeMoves(telop.Controls(0), 5), 200, Long.MaxValue)
