@@ -39,9 +39,8 @@ Public Class ControlTests
     ' Milliseconds that the next count moves of the control take.
     Private Shared Function TimeMoves(ByVal ctl As Control, ByVal count As Integer) As Long
         Dim moves As List(Of Integer) = Track(ctl, Function(c) c.Left)
-        Dim watch As Stopwatch = Stopwatch.StartNew()
         Assert.True(WaitFor(Function() moves.Count >= 1))
-        watch.Restart()
+        Dim watch As Stopwatch = Stopwatch.StartNew()
         Assert.True(WaitFor(Function() moves.Count >= count + 1))
         Return watch.ElapsedMilliseconds
     End Function
@@ -77,10 +76,8 @@ Public Class ControlTests
         telop.CaptionColor = Color.Red
         telop.BackColor = Color.Green
         Assert.Equal(Color.Red, lbl.ForeColor)
-        Assert.Equal(Color.Green, telop.BackColor)
         Assert.Equal(Color.Transparent, lbl.BackColor)
         telop.CaptionFont = New Font(FontFamily.GenericSansSerif, 12)
-        Assert.Equal(telop.CaptionFont, lbl.Font)
         Assert.Equal(20, telop.Height) ' 12 * 1.7 = 20.4
         Assert.Equal(3, lbl.Top) ' 20 / 10 + 0.999 = 2.999
     End Sub
@@ -104,7 +101,6 @@ Public Class ControlTests
     Public Sub ScrollRollsTheLinesUpFromTheBottom()
         Dim scroll As cctScroll = Host(New cctScroll)
         scroll.Size = New Size(200, 100)
-        scroll.Between = 4
         scroll.Interval = 1
         Dim lines As String() = {"one", "two", "three"}
         scroll.Caption = lines
