@@ -37,13 +37,19 @@ Public Class cctScroll
         Set(ByVal Value As String())
             m_strCaption = Value
             mfnc_blnCreateLabels(Value)
-            Timer1.Enabled = True
+            Timer1.Enabled = (Value.Length > 0)
         End Set
     End Property
 
     Private Function mfnc_blnCreateLabels(ByVal strCaptions() As String) As Boolean
         'strCaption() の配列の要素数だけ Label を作成する。
         Dim Ret As Boolean = False
+        '前回の Label を破棄する。
+        If Not m_lblCaption Is Nothing Then
+            For intCount As Integer = 0 To m_lblCaption.Length - 1
+                m_lblCaption(intCount).Dispose()
+            Next
+        End If
         ReDim m_lblCaption(strCaptions.Length - 1)
         For intCount As Integer = 0 To strCaptions.Length - 1
             m_lblCaption(intCount) = New Label

@@ -119,6 +119,12 @@ Public Class ControlTests
                 Assert.Equal(CInt((scroll.Width - labels(i).Width) / 2), labels(i).Left)
             Next
         Next
+        ' A new set takes the place of the old labels, and an empty set stops without a fault.
+        scroll.Caption = {"four"}
+        Assert.Equal({"four"}, scroll.Controls.Cast(Of Control)().Skip(1).Select(Function(l) l.Text))
+        Assert.True(labels(0).IsDisposed)
+        scroll.Caption = {}
+        Assert.False(WaitFor(Function() scroll.Controls.Count > 1, 0.3))
     End Sub
 
     <Fact>
