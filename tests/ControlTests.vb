@@ -85,6 +85,7 @@ Public Class ControlTests
     <Fact>
     Public Sub TelopSpeedIsTheIntervalAndOutlivesResizes()
         Dim telop As cctTelop = Host(New cctTelop)
+        telop.Speed = telop.Speed ' as a designer writes back what it read
         telop.Speed = 50
         telop.Width += 20
         Assert.Equal(50, telop.Speed)
