@@ -44,7 +44,6 @@ Public Class cctScroll
     Private Function mfnc_blnCreateLabels(ByVal strCaptions() As String) As Boolean
         'strCaption() の配列の要素数だけ Label を作成する。
         Dim Ret As Boolean = False
-        '前回の Label を破棄する。
         If Not m_lblCaption Is Nothing Then
             For intCount As Integer = 0 To m_lblCaption.Length - 1
                 m_lblCaption(intCount).Dispose()
