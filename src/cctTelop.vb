@@ -8,7 +8,7 @@ Imports System.Windows.Forms
 Public Class cctTelop
     Inherits System.Windows.Forms.UserControl
 
-    Dim m_insSpeed As Integer = 10 'テロップの流れる速さを指定
+    Dim m_intSpeed As Integer = 10 'テロップの流れる速さを指定
 
     Private m_blnOneTwo As Boolean = True
 
@@ -20,7 +20,7 @@ Public Class cctTelop
         Me.Height = lblTelop1.Font.Size * 1.7
         Call msub_setResize()
         ' Every resize puts back the interval that Speed set (10 ms until then).
-        Timer1.Interval = m_insSpeed
+        Timer1.Interval = m_intSpeed
     End Sub
 
     Public Sub New()
@@ -64,13 +64,13 @@ Public Class cctTelop
 
     Public Property Speed() As Integer
         Get
-            Speed = m_insSpeed
+            Speed = m_intSpeed
         End Get
         Set(ByVal Value As Integer)
             ' Interval is in milliseconds, so larger values scroll slower; values below 1 are
             ' refused by the timer before the field is stored.
             Timer1.Interval = Value
-            m_insSpeed = Value
+            m_intSpeed = Value
         End Set
     End Property
 
