@@ -43,7 +43,6 @@ Public Class cctScroll
 
     Private Function mfnc_blnCreateLabels(ByVal strCaptions() As String) As Boolean
         'strCaption() の配列の要素数だけ Label を作成する。
-        Dim Ret As Boolean = False
         If Not m_lblCaption Is Nothing Then
             For intCount As Integer = 0 To m_lblCaption.Length - 1
                 m_lblCaption(intCount).Dispose()
@@ -63,7 +62,7 @@ Public Class cctScroll
             m_intBaseTop = Me.Height
         Next
         Me.Controls.AddRange(m_lblCaption)
-        Return Ret
+        Return False
     End Function
 
     Public Overrides Property Font() As System.Drawing.Font
@@ -87,7 +86,6 @@ Public Class cctScroll
 
     Private Sub msub_ScrollCaption()
         Dim intLoop As Int32
-        Dim strMessage As String = ""
         For intLoop = 0 To m_lblCaption.Length - 1
             ' Rows are spaced by the first label's height plus Between. For example, with base
             ' 403, height 16 and Between 10, row 2 sits at 403 + 32 + 20 = 455.
